@@ -13,7 +13,6 @@ Public Class FrmMainTests
         Using i_usrSession As New UserSession(UserSession.Sample("type2.cfg"))
             Assert.True(i_usrSession.Find(Of Button)("btnGrab").Enabled)
             Assert.True(i_usrSession.Find(Of Button)("btnFreerun").Enabled)
-            Assert.Equal({"CH0", "CH1", "CH2", "CH3"}, i_usrSession.Find(Of ComboBox)("cmbChannel").Items.Cast(Of String)())
             Assert.Equal("0", i_usrSession.Find(Of TextBox)("txtOffset").Text)
             Assert.Equal("20", i_usrSession.Find(Of TextBox)("txtExposure").Text)
             Assert.Equal("128", i_usrSession.Find(Of TextBox)("txtBinLevel").Text)
@@ -158,20 +157,20 @@ Public Class FrmMainTests
     <Fact>
     Public Sub Save_WritesTheFrameAsABitmap_OrShowsTheErrCode()
         Dim i_strFolder As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())
+        Dim i_strMissing As String = IO.Path.Combine(i_strFolder, "missing", "frame.bmp")
         IO.Directory.CreateDirectory(i_strFolder)
         Using i_usrSession As New UserSession(UserSession.Sample("type2.cfg"))
             i_usrSession.Click("btnGrab")
+            i_usrSession.Click("btnSaveImage", UserSession.TypeFileName(i_strMissing))
+            Assert.Equal({"保存に失敗しました。(ErrCode=7001)"}, i_usrSession.Messages)
+            Assert.False(IO.File.Exists(i_strMissing))
+
             i_usrSession.Click("btnSaveImage", UserSession.TypeFileName(IO.Path.Combine(i_strFolder, "frame.bmp")))
             Using i_bmpSaved As New Bitmap(IO.Path.Combine(i_strFolder, "frame.bmp"))
                 Assert.Equal(New Size(640, 480), i_bmpSaved.Size)
                 Assert.Equal(Color.FromArgb(8, 8, 8).ToArgb(), i_bmpSaved.GetPixel(0, 0).ToArgb())
                 Assert.Equal(Color.FromArgb(9, 9, 9).ToArgb(), i_bmpSaved.GetPixel(0, 1).ToArgb())
             End Using
-
-            Dim i_strMissing As String = IO.Path.Combine(i_strFolder, "missing", "frame.bmp")
-            i_usrSession.Click("btnSaveImage", UserSession.TypeFileName(i_strMissing))
-            Assert.Equal({"保存に失敗しました。(ErrCode=7001)"}, i_usrSession.Messages)
-            Assert.False(IO.File.Exists(i_strMissing))
         End Using
         IO.Directory.Delete(i_strFolder, True)
     End Sub

@@ -92,7 +92,8 @@ Friend NotInheritable Class UserSession
                     Messages.Add(CStr(i_frmDialog.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(i_frmDialog)))
                     i_frmDialog.Close()
                 ElseIf m_queAnswers.Count > 0 Then
-                    m_queAnswers.Dequeue()(i_frmDialog)
+                    ' Run after this tick, so that the timer answers what the answer itself shows.
+                    i_frmDialog.BeginInvoke(m_queAnswers.Dequeue(), i_frmDialog)
                 Else
                     Messages.Add("unexpected dialog: " & i_frmDialog.Text)
                     i_frmDialog.Close()
@@ -103,8 +104,11 @@ Friend NotInheritable Class UserSession
 
     ' A dialog shown again (the same form) is answered again.
     Private Sub Hidden(ByVal sender As Object, ByVal e As EventArgs)
-        RemoveHandler CType(sender, Form).VisibleChanged, AddressOf Hidden
-        m_hshAnswered.Remove(CType(sender, Form))
+        Dim i_frmDialog As Form = CType(sender, Form)
+        If Not i_frmDialog.Visible Then
+            RemoveHandler i_frmDialog.VisibleChanged, AddressOf Hidden
+            m_hshAnswered.Remove(i_frmDialog)
+        End If
     End Sub
 
     Private Shared Sub ClickOn(ByVal frmDialog As Form, ByVal strName As String)
