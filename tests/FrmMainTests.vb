@@ -223,7 +223,7 @@ Public Class FrmMainTests
         Dim i_vidBoard As AxFVXCOMVIDEOLib.AxFvxVideo = i_usrSession.Find(Of AxFVXCOMVIDEOLib.AxFvxVideo)("AxFvxVideo1")
         Dim i_imgImage As AxFVXCOMIMAGELib.AxFvxImage = i_usrSession.Find(Of AxFVXCOMIMAGELib.AxFvxImage)("AxFvxImage1")
         i_usrSession.Click("btnFreerun")
-        i_usrSession.Form.Close()
+        i_usrSession.MainForm.Close()
         UserSession.Pump(300)
         i_usrSession.Dispose()
         Assert.Empty(i_usrSession.Messages)

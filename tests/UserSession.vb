@@ -6,7 +6,7 @@
 Friend NotInheritable Class UserSession
     Implements IDisposable
 
-    Public ReadOnly Form As New video.frmMain()
+    Public ReadOnly MainForm As New video.frmMain()
     Public ReadOnly Messages As New List(Of String)
     Private ReadOnly m_queAnswers As New Queue(Of Action(Of Form))
     Private ReadOnly m_hshAnswered As New HashSet(Of Form)
@@ -18,7 +18,7 @@ Friend NotInheritable Class UserSession
         m_tmrAnswer.Start()
         m_queAnswers.Enqueue(Sub(frmLicence) ClickOn(frmLicence, "btnAccept"))
         m_queAnswers.Enqueue(PickFile(strConfFile))
-        Form.Show()
+        MainForm.Show()
     End Sub
 
     Public Shared Function Sample(ByVal strName As String) As String
@@ -47,7 +47,7 @@ Friend NotInheritable Class UserSession
     End Function
 
     Public Function Find(Of T As Control)(ByVal strName As String) As T
-        Return CType(Form.Controls.Find(strName, True)(0), T)
+        Return CType(MainForm.Controls.Find(strName, True)(0), T)
     End Function
 
     ''' <summary>Clicks a button of frmMain; the answers are given to the dialogs it shows.</summary>
@@ -120,7 +120,7 @@ Friend NotInheritable Class UserSession
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        Form.Close()
+        MainForm.Close()
         m_tmrAnswer.Dispose()
     End Sub
 End Class
