@@ -126,11 +126,13 @@ Public Class FrmMainTests
             i_usrSession.Slide("trcBinLevel", 10)
             Assert.Equal("10", i_usrSession.Find(Of TextBox)("txtBinLevel").Text)
             i_usrSession.Click("btnGrab")
-            Assert.Equal({0, 0, 255, 255}, {0, 1, 2, 3}.Select(Function(x) Level(i_usrSession.Shown(), x)))
+            Dim i_bmpShown As Bitmap = i_usrSession.Shown()
+            Assert.Equal({0, 0, 255, 255}, {0, 1, 2, 3}.Select(Function(x) Level(i_bmpShown, x)))
             i_usrSession.Slide("trcBinLevel", 14)
             i_usrSession.Choose("cmbImageType", 3)
             i_usrSession.Click("btnGrab")
-            Assert.Equal({12, 13, 255, 255}, {0, 1, 2, 3}.Select(Function(x) Level(i_usrSession.Shown(), x)))
+            i_bmpShown = i_usrSession.Shown()
+            Assert.Equal({12, 13, 255, 255}, {0, 1, 2, 3}.Select(Function(x) Level(i_bmpShown, x)))
         End Using
     End Sub
 
