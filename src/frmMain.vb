@@ -187,10 +187,10 @@ Public Class frmMain
                 Call cmbImageType.Items.Add("1画素8bitで閾値以上を255に")
                 cmbImageType.SelectedIndex = 0
 
-                ' The default range is restored on every open so a previously opened type 6/7
-                ' board does not leave the wide range in place.
-                trcOffSet.Minimum = -128
-                trcOffSet.Maximum = 127
+                ' The range is set on every open so a previously opened type 6/7 board does not
+                ' leave the wide range in place, and so a type 6/7 board's offset fits the trackbar.
+                trcOffSet.Minimum = If(i_intCaptureType = 6 Or i_intCaptureType = 7, -512, -128)
+                trcOffSet.Maximum = If(i_intCaptureType = 6 Or i_intCaptureType = 7, 511, 127)
                 lbVideoOffsetMin.Text = -128
                 lbVideoOffsetMax.Text = 127
 
@@ -336,7 +336,7 @@ Public Class frmMain
             AxFvxDisplayEx1.Magnification = i_heightZoom
         End If
         Me.btnDispPlus.Enabled = True
-        Me.btnDispMinus.Enabled = True
+        Me.btnDispMinus.Enabled = AxFvxDisplayEx1.Magnification > 0.5
     End Sub
 
     Private Sub btnGrab_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGrab.Click

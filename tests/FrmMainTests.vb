@@ -38,6 +38,7 @@ Public Class FrmMainTests
     <InlineData("type4.cfg", False, True, False, 2, 3, -128)>
     <InlineData("type2.cfg", True, True, True, 4, 3, -128)>
     <InlineData("type6.cfg", True, True, True, 4, 3, -512)>
+    <InlineData("type7.cfg", True, True, True, 2, 3, -512)>
     Public Sub Open_CaptureType_EnablesWhatTheBoardCanDo(ByVal strConfFile As String, ByVal blnOffset As Boolean, ByVal blnExposure As Boolean, ByVal blnBinarize As Boolean, ByVal intChannels As Integer, ByVal intTriggers As Integer, ByVal intOffsetMin As Integer)
         Using i_usrSession As New UserSession(UserSession.Sample(strConfFile))
             Assert.Equal(blnOffset, i_usrSession.Find(Of TrackBar)("trcOffSet").Enabled)
@@ -197,6 +198,11 @@ Public Class FrmMainTests
             i_usrSession.Click("btnDispFull")
             Assert.Equal(Math.Min(i_dspDisplay.Width / 640, i_dspDisplay.Height / 480), i_dspDisplay.Magnification)
             Assert.True(i_btnMinus.Enabled And i_btnPlus.Enabled)
+            ' An image over twice the display's width fits below 0.5, where minus ends.
+            i_usrSession.Click("btnResetVideoConfFile", UserSession.PickFile(UserSession.Sample("type7.cfg")))
+            i_usrSession.Click("btnDispFull")
+            Assert.Equal(i_dspDisplay.Width / 2048, i_dspDisplay.Magnification)
+            Assert.False(i_btnMinus.Enabled)
         End Using
     End Sub
 
