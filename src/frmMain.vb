@@ -21,7 +21,7 @@ Public Class frmMain
     ''' <summary>
     ''' True while Timer1 drives continuous grabbing. It is flipped at the end of btnFreerun_Click.
     ''' </summary>
-    Dim m_bInsFreerun As Boolean
+    Dim m_bInFreerun As Boolean
 
 
     Dim m_intCaptureType As Integer
@@ -361,7 +361,7 @@ Public Class frmMain
 
     Private Sub btnFreerun_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFreerun.Click
 
-        If m_bInsFreerun = True Then
+        If m_bInFreerun = True Then
 
             Timer1.Enabled = False
 
@@ -378,7 +378,7 @@ Public Class frmMain
 
         End If
 
-        m_bInsFreerun = Not m_bInsFreerun
+        m_bInFreerun = Not m_bInFreerun
         Application.DoEvents()
 
     End Sub
@@ -412,7 +412,7 @@ Public Class frmMain
 
             Me.btnGrab.Enabled = True
             Me.btnFreerun.Text = "Freerun"
-            m_bInsFreerun = False
+            m_bInFreerun = False
 
         Finally
             Call AxFvxDisplayEx1.DrawImage(AxFvxImage1.GetOcx)
@@ -448,7 +448,7 @@ Public Class frmMain
     End Sub
 
     Private Sub btnResetVideoConfFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnResetVideoConfFile.Click
-        If m_bInsFreerun = True Then
+        If m_bInFreerun = True Then
             ' Freerun is stopped before reopening so no tick grabs while the device is closed and
             ' reopened.
             Timer1.Stop()
@@ -456,7 +456,7 @@ Public Class frmMain
 
             Me.btnGrab.Enabled = True
             Me.btnFreerun.Text = "Freerun"
-            m_bInsFreerun = False
+            m_bInFreerun = False
 
         End If
 
