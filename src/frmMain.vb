@@ -53,7 +53,7 @@ Public Class frmMain
         Dim i_intCaptureNum As Integer
         Dim i_intCaptureType As Integer
         Dim i_intTriggerType As Long
-        Dim i_intCOMportRet As Integer
+        Dim i_intPortNum As Integer
         Dim i_intCol As Integer
 
         ' A cancelled dialog leaves the path empty. The open block is then skipped and any open
@@ -118,31 +118,31 @@ Public Class frmMain
                     Case 1
                         'FV21Pro-Multi
                         'FV21Pro
-                        i_intCOMportRet = 4
+                        i_intPortNum = 4
                     Case 2
                         'FV21-SBS
-                        i_intCOMportRet = 2
+                        i_intPortNum = 2
                     Case 3
                         'FV21-Multi
                         'FV21-BAY
-                        i_intCOMportRet = 2
+                        i_intPortNum = 2
                     Case 4
                         'DCAM
-                        i_intCOMportRet = 1
+                        i_intPortNum = 1
                     Case 5
                         'FV21Pro-Multi-HT
-                        i_intCOMportRet = 4
+                        i_intPortNum = 4
                     Case 6
                         'FV22
-                        i_intCOMportRet = 4
+                        i_intPortNum = 4
                     Case 7
                         'FV22-SBS
-                        i_intCOMportRet = 2
+                        i_intPortNum = 2
                     Case 8
                         'DCAM-Direct
-                        i_intCOMportRet = 1
+                        i_intPortNum = 1
                     Case Else
-                        i_intCOMportRet = 0
+                        i_intPortNum = 0
                 End Select
 
                 '!!!!!!!!!!!!注意!!!!!!!!!!!!!
@@ -154,7 +154,7 @@ Public Class frmMain
 
                 cmbChannel.Items.Clear()
                 'FV21Pro-Multiを初期化
-                For i_intCol = 0 To (i_intCaptureNum * i_intCOMportRet) - 1
+                For i_intCol = 0 To (i_intCaptureNum * i_intPortNum) - 1
                     Call cmbChannel.Items.Add("CH" & i_intCol.ToString("0"))
                 Next
 
