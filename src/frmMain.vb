@@ -52,7 +52,7 @@ Public Class frmMain
         Dim i_intRet As Integer
         Dim i_intCaptureNum As Integer
         Dim i_intCaptureType As Integer
-        Dim i_intTriggerType As Long
+        Dim i_intTriggerType As Integer
         Dim i_intPortNum As Integer
         Dim i_intCol As Integer
 
